@@ -1,0 +1,56 @@
+Partial Class FormMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RadioButtonALM_ACTIVE As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonALM_ALL As System.Windows.Forms.RadioButton
+    Friend WithEvents ColumnHeaderVendor As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ButtonUpdateALM As System.Windows.Forms.Button
+    Friend WithEvents LabelSaveReminder As System.Windows.Forms.Label
+    Friend WithEvents OpenLogFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TimerFileRead As System.Timers.Timer
+    Friend WithEvents GroupBoxGPSRate As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButtonGPSRateHigh As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonGPSRateLow As System.Windows.Forms.RadioButton
+    Friend WithEvents ButtonUpdateGPSRate As System.Windows.Forms.Button
+    Friend WithEvents ForceConnectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LabelPlayBackMode As System.Windows.Forms.Label
+    Friend WithEvents GroupBoxPWR As System.Windows.Forms.GroupBox
+    Friend WithEvents ButtonUpdateTxPWR As System.Windows.Forms.Button
+    Friend WithEvents RadioButtonPWR12W As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonPWR2W As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBoxTxStatus As System.Windows.Forms.GroupBox
+    Friend WithEvents LabelTxStatus As System.Windows.Forms.Label
+    Friend WithEvents PictureTxStatusLED As System.Windows.Forms.PictureBox
+    Friend WithEvents LabelTxDisableReason As System.Windows.Forms.Label
+    Friend WithEvents LabelTxStatusReason As System.Windows.Forms.Label
+    Friend WithEvents RadioButtonGPSOff As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBoxSRMText As System.Windows.Forms.GroupBox
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents RadioButtonSRMCustom As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonSRMDefault As System.Windows.Forms.RadioButton
+    Friend WithEvents MaskedTextBoxSRMText As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents ButtonUpdateSRMText As System.Windows.Forms.Button
+    Friend WithEvents GroupBoxSAR As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButtonSARDisable As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonSAREnable As System.Windows.Forms.RadioButton
+    Friend WithEvents ButtonUpdateSAR As System.Windows.Forms.Button
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDownSAR As System.Windows.Forms.NumericUpDown
+    Friend WithEvents TimerSWUpdate As System.Timers.Timer
+    Friend WithEvents LabelGPSMode As System.Windows.Forms.Label
+    Friend WithEvents LabelGPSModeData As System.Windows.Forms.Label
+    Friend WithEvents LabelWAASkey As System.Windows.Forms.Label
+    Friend WithEvents PictureBoxWAASkey As System.Windows.Forms.PictureBox
+    Friend WithEvents ColumnHeaderBearing As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ToolStripStatusLabelTimeDate As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents RadioButtonShowGPS As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonShowGLONASS As System.Windows.Forms.RadioButton
+    Friend WithEvents LabelRayStatus As System.Windows.Forms.Label
+    Friend WithEvents GroupBoxSBAS As System.Windows.Forms.GroupBox
+    Friend WithEvents ButtonUpdateWAAS As System.Windows.Forms.Button
+    Friend WithEvents RadioButtonEnableWAAS As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonDisableWAAS As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBoxBaud As System.Windows.Forms.GroupBox
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents LabelRS422outBaud As System.Windows.Forms.Label
+End Class
