@@ -40,6 +40,7 @@ Partial Public Class FormMain
 
     Private GPSList As New PointPairList
     Private ConnectCount As Integer = 0
+    Private CheckCount As Integer = 0
 
     Private VDLConv As New VDL
     Private VesselList As New VesselCollection

@@ -82,7 +82,7 @@ Partial Public Class FormMain
 
     End Sub
 
-    Private Sub TimerStartup_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs)
+    Private Sub TimerStartup_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles TimerStartup.Elapsed
 
         ' Get static and version data
 
@@ -252,8 +252,8 @@ Partial Public Class FormMain
                 SerialPort1.Open()
                 SerialPort1.DtrEnable = True
                 ' Null bytes are dropped, so they never appear inside the strings that ReadLine
-                ' returns.
-                SerialPort1.DiscardNull = True
+                ' returns. Mono's serial port does not implement DiscardNull and throws.
+                If Type.GetType("Mono.Runtime") Is Nothing Then SerialPort1.DiscardNull = True
 
                 ' Add sensible timeout for read/write
                 SerialPort1.ReadTimeout = 1000
@@ -560,7 +560,7 @@ Partial Public Class FormMain
     End Sub
 
 
-    Private Sub TimerConnectionTimeout_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs)
+    Private Sub TimerConnectionTimeout_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles TimerConnectionTimeout.Elapsed
         'Method to repeatedly run until either a connection timeout occurs of static data is acquired
         ConnectCount = ConnectCount + 1
 

@@ -595,7 +595,7 @@ Partial Public Class FormMain
         End If
     End Sub
 
-    Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
         SplashScreen1.Show()
     End Sub
 
@@ -603,7 +603,7 @@ Partial Public Class FormMain
         Me.Close()
     End Sub
 
-    Private Sub ButtonUpdateFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonUpdateFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonUpdateFile.Click
         'function to choose update file
         OpenFileDialogUpdate.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
         OpenFileDialogUpdate.Filter = "hex files (*.hex)|*.hex"
@@ -662,7 +662,7 @@ Partial Public Class FormMain
         End If
     End Sub
 
-    Private Sub ButtonStartUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonStartUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonStartUpdate.Click
         'disallow updates and disconnecting in middle of updates
         ButtonUpdateFile.Enabled = False
         ' These controls stay disabled until UpdateComplete re-enables them.

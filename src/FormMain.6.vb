@@ -10,7 +10,7 @@ Partial Public Class FormMain
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub ButtonUpdateStatic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonUpdateStatic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonUpdateStatic.Click
 
         Dim newStaticData As StaticData
         Dim NMEASentence As String
@@ -137,7 +137,7 @@ Partial Public Class FormMain
 
     End Sub
 
-    Private Sub ButtonMMSIInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonMMSIInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMMSIInfo.Click
         AboutBoxMMSI.ShowDialog()
     End Sub
 
@@ -163,7 +163,7 @@ Partial Public Class FormMain
 
     End Function
 
-    Private Sub MaskedTextBoxDimA_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub MaskedTextBoxDimA_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MaskedTextBoxDimA.Validating
 
         ' A blank box gives Val 0 and passes. Setting e.Cancel keeps focus in the box until the
         ' value is back in range.
@@ -175,7 +175,7 @@ Partial Public Class FormMain
 
     End Sub
 
-    Private Sub MaskedTextBoxDimB_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub MaskedTextBoxDimB_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MaskedTextBoxDimB.Validating
 
         If Val(MaskedTextBoxDimB.Text) < 0 Or Val(MaskedTextBoxDimB.Text) > 511 Then
             e.Cancel = True
@@ -207,13 +207,13 @@ Partial Public Class FormMain
         End If
     End Sub
 
-    Private Sub MaskedTextBoxDimA_Validated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MaskedTextBoxDimA_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MaskedTextBoxDimA.Validated
         ' Validated runs only when Validating was not cancelled, so the error mark is cleared only
         ' once the value is accepted.
         ErrorProvider1.SetError(MaskedTextBoxDimA, "")
     End Sub
 
-    Private Sub MaskedTextBoxDimB_Validated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MaskedTextBoxDimB_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MaskedTextBoxDimB.Validated
         ErrorProvider1.SetError(MaskedTextBoxDimB, "")
     End Sub
 
@@ -640,7 +640,7 @@ Partial Public Class FormMain
     End Sub
 
 
-    Private Sub ListViewDblBufferOther_ColumnClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub ListViewDblBufferOther_ColumnClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListViewDblBufferOther.ColumnClick
 
         ' Static keeps the last clicked column between calls. Clicking the same column again flips
         ' the order, and clicking a new column starts ascending.
@@ -668,7 +668,7 @@ Partial Public Class FormMain
                              ListViewDblBufferOther.Sorting)
     End Sub
 
-    Private Sub TimerVesselsUpdate_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs)
+    Private Sub TimerVesselsUpdate_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles TimerVesselsUpdate.Elapsed
 
         If ListViewDblBufferOther Is Nothing Then
             Exit Sub
@@ -738,7 +738,7 @@ Partial Public Class FormMain
     ''' tick and is hidden on the next one. Entries are only hidden and never removed from
     ''' VesselList.
     ''' </summary>
-    Private Sub TimerAgeVessels_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs)
+    Private Sub TimerAgeVessels_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles TimerAgeVessels.Elapsed
         ListMutex.WaitOne()
 
         For Each thisVessel As Vessel In VesselList

@@ -420,7 +420,6 @@ Partial Class FormMain
         'SerialPort1
         '
         Me.SerialPort1.BaudRate = BOOTLOADER_BAUD_RATE
-        Me.SerialPort1.DiscardNull = True
         Me.SerialPort1.ReadTimeout = 1000
         Me.SerialPort1.WriteBufferSize = 4096
         Me.SerialPort1.WriteTimeout = 1000
