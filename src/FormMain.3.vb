@@ -259,6 +259,24 @@ Partial Public Class FormMain
                 SerialPort1.ReadTimeout = 1000
                 SerialPort1.WriteTimeout = 1000
 
+                ' Mono's serial port never raises DataReceived, so a background thread raises it
+                ' for each waiting line until the port closes.
+                If Type.GetType("Mono.Runtime") IsNot Nothing Then
+                    Dim RxThread As New Thread(Sub()
+                                                   Try
+                                                       While SerialPort1.IsOpen
+                                                           If SerialPort1.BytesToRead > 0 Then
+                                                               SerialPort1_DataReceived(SerialPort1, Nothing)
+                                                           Else
+                                                               Thread.Sleep(10)
+                                                           End If
+                                                       End While
+                                                   Catch ex As Exception
+                                                   End Try
+                                               End Sub)
+                    RxThread.IsBackground = True
+                    RxThread.Start()
+                End If
 
             Catch threadEx As Exception
 
@@ -783,7 +801,7 @@ Partial Public Class FormMain
 
             End If
 
-        ElseIf GVSLine = "$GPGSV" Then
+        ElseIf GVSLine = "$GPGSV" Or GVSLine = "$GLGSV" Then
             ' Extract GPS Satellite in View data
             '$GPGSV,5,4,14,08,,,25,09,,,27,10,,,27,11,,,37*75
             '$GPGSV,3,3,09,10,20,100,39,12,21,147,40,14,46,349,42*45
@@ -791,31 +809,35 @@ Partial Public Class FormMain
 
             NumSV = Val(GPSSentence(1)) 'Number of sentences
             SignalNum = Val(GPSSentence(2)) 'Current sentence
+            ' $GLGSV fills the GLONASS slots the same way.
+            Dim GSVData() As GPSGSVData = CurrentGSVData
+            If GVSLine = "$GLGSV" Then GSVData = CurrentGLGSVData
 
             '4 satellites per sentence.  
             ' 3 sentences + first 2 sats of last sentence
 
             If SignalNum = 1 Then ' All sat to 0 to remove any no longer avaialable
                 ' The first sentence of a cycle zeroes all 17 slots, indices 0 to 16, so
-                ' satellites that dropped out of view leave no bar. CurrentGSVData must hold at
+                ' satellites that dropped out of view leave no bar. GSVData must hold at
                 ' least 17 entries.
                 For i = 0 To 16
-                    CurrentGSVData(i).SVcno = 0
-                    CurrentGSVData(i).SVid = 0
+                    GSVData(i).SVcno = 0
+                    GSVData(i).SVid = 0
                 Next
             End If
 
-            NumSVInView = Val(GPSSentence(3))
+            Dim InView As Integer = Val(GPSSentence(3))
+            If GVSLine = "$GLGSV" Then NumGLSVInView = InView Else NumSVInView = InView
 
             ' Only parse valid ones...but is the id here always the PRN?
             If SignalNum = NumSV Then 'last set is often odd
                 ' Worked example for the last sentence of a cycle: with 3 sentences and 9
                 ' satellites in view, Croffset is 12 - 9 = 3, so NumCronta is 1 and only the first
-                ' satellite block of that sentence is read. This assumes NumSVInView is at least
+                ' satellite block of that sentence is read. This assumes InView is at least
                 ' (NumSV - 1) * 4 + 1, so that NumCronta stays between 1 and 4.
                 Croffset = (NumSV * 4) ' * 4 = offset into array
 
-                Croffset = Croffset - NumSVInView
+                Croffset = Croffset - InView
 
                 NumCronta = 4 - Croffset
             Else
@@ -826,9 +848,9 @@ Partial Public Class FormMain
                 ' Sentence n fills slots (n - 1) * 4 to (n - 1) * 4 + 3. Block k has its ID at
                 ' field 4 * (k + 1) and its C/No at three fields later. For example, block 0 uses
                 ' fields 4 and 7, and block 3 uses fields 16 and 19.
-                CurrentGSVData((SignalNum - 1) * 4 + CurrentSV).SVid = Val(GPSSentence(4 * (CurrentSV + 1)))
+                GSVData((SignalNum - 1) * 4 + CurrentSV).SVid = Val(GPSSentence(4 * (CurrentSV + 1)))
                 ' Currently overwirites last value
-                CurrentGSVData((SignalNum - 1) * 4 + CurrentSV).SVcno = Val(GPSSentence(4 * (CurrentSV + 1) + 3))
+                GSVData((SignalNum - 1) * 4 + CurrentSV).SVcno = Val(GPSSentence(4 * (CurrentSV + 1) + 3))
 
             Next CurrentSV
 
@@ -836,7 +858,7 @@ Partial Public Class FormMain
             If SignalNum = NumSV Then ' always the last one
                 ' The chart is redrawn only after the last sentence, so it never shows a cycle
                 ' that is only partly overwritten.
-                GPSGraphUpdate("GPS")
+                GPSGraphUpdate(If(GVSLine = "$GLGSV", "GLONASS", "GPS"))
             End If
 
             ' Update GUI
@@ -844,13 +866,18 @@ Partial Public Class FormMain
             LabelSVInUseData.Text = CStr(NumSVInUse)
             LabelSVInViewData.Text = CStr(NumSVInView)
 
-        ElseIf GVSLine = "$GPGSA" Then
+        ElseIf GVSLine = "$GPGSA" Or GVSLine = "$GNGSA" Then
             ' Get GPS sat id currently in use
             ' $GPGSA,A,3,30,27,13,26,04,17,32,,,,,,1.31,0.81,1.03*3B
+            ' A $GNGSA lists one system: GLONASS when its ids are 65 and above, else GPS.
 
             For SVnum = 3 To 14
-                CurrentGSAData(SVnum - 3) = Val(GPSSentence(SVnum))
-                CurrentGPGSAData(SVnum - 3) = Val(GPSSentence(SVnum))
+                If GVSLine = "$GNGSA" And Val(GPSSentence(3)) >= 65 Then
+                    CurrentGLGSAData(SVnum - 3) = Val(GPSSentence(SVnum))
+                Else
+                    CurrentGSAData(SVnum - 3) = Val(GPSSentence(SVnum))
+                    CurrentGPGSAData(SVnum - 3) = Val(GPSSentence(SVnum))
+                End If
             Next
 
         ElseIf GVSLine = "$GPGGA" Or GVSLine = "$GNGGA" Then

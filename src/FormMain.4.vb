@@ -80,6 +80,19 @@ Partial Public Class FormMain
     End Sub
 
     ''' <summary>
+    ''' The GPS and GLONASS buttons choose which system the chart shows.
+    ''' </summary>
+    Private Sub RadioButtonShowGNSS_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButtonShowGPS.CheckedChanged, RadioButtonShowGLONASS.CheckedChanged
+        If RadioButtonShowGLONASS.Checked Then
+            GPSDisplayType = GNSSType.GLONASS
+            GPSGraphUpdate("GLONASS")
+        Else
+            GPSDisplayType = GNSSType.GPS
+            GPSGraphUpdate("GPS")
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Updates the  GPS field Values when Rx'd
     ''' </summary>
     ''' <param name="FixState"></param>

@@ -1,0 +1,187 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs every form on one thread, as Windows Forms under Mono wants, and reaches the form's
+''' private members the way the program's own handlers do.
+''' </summary>
+Public Module Harness
+
+    Public ReadOnly Root As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../.."))
+    Public Const Port As String = "/dev/ttyUSB9"
+
+    Private ReadOnly Jobs As New Concurrent.BlockingCollection(Of Action)
+    Private ReadOnly Worker As Thread = StartWorker()
+
+    Private Function StartWorker() As Thread
+        Dim t As New Thread(Sub()
+                                For Each job As Action In Jobs.GetConsumingEnumerable()
+                                    job()
+                                Next
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Return t
+    End Function
+
+    ''' <summary>
+    ''' Runs Body on the form thread; an assertion that fails there fails the test.
+    ''' </summary>
+    Public Sub OnUi(ByVal body As Action)
+        Dim failure As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
+        Using done As New ManualResetEventSlim
+            Jobs.Add(Sub()
+                         Try
+                             body()
+                         Catch ex As Exception
+                             failure = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
+                         Finally
+                             done.Set()
+                         End Try
+                     End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then failure.Throw()
+    End Sub
+
+    ''' <summary>
+    ''' Lets the form's timers and received lines run until Condition holds.
+    ''' </summary>
+    Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Double = 15) As Boolean
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do
+            Application.DoEvents()
+            If condition() Then Return True
+            Thread.Sleep(20)
+        Loop While Now < until
+        Return False
+    End Function
+
+    Public Sub Pump(ByVal seconds As Double)
+        WaitFor(Function() False, seconds)
+    End Sub
+
+    Public Function GetMember(ByVal target As Object, ByVal name As String) As Object
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+        Dim f As FieldInfo = target.GetType().GetField(name, flags)
+        If f IsNot Nothing Then Return f.GetValue(target)
+        Return target.GetType().GetProperty(name, flags).GetValue(target, Nothing)
+    End Function
+
+    Public Function Ctl(Of T)(ByVal target As Object, ByVal name As String) As T
+        Return CType(GetMember(target, name), T)
+    End Function
+
+    Public Sub SetField(ByVal target As Object, ByVal name As String, ByVal value As Object)
+        target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(target, value)
+    End Sub
+
+    Public Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
+    End Function
+
+    ''' <summary>
+    ''' Raises a control's event through its protected On... method, as the user's action would.
+    ''' </summary>
+    Public Sub Raise(ByVal control As Object, ByVal onMethod As String, ByVal args As EventArgs)
+        control.GetType().GetMethod(onMethod, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, New Object() {args})
+    End Sub
+
+    Public Sub Click(ByVal form As Object, ByVal name As String)
+        Raise(GetMember(form, name), "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Closes each dialog the form opens (message boxes and file dialogs) with Answer, keeping
+    ''' their titles. A file dialog takes FileName first.
+    ''' </summary>
+    Public Class DialogAnswerer
+        Implements IDisposable
+        Public ReadOnly Seen As New List(Of String)
+        Private ReadOnly Ticker As New Windows.Forms.Timer With {.Interval = 100}
+
+        Public Sub New(ByVal answer As DialogResult)
+            AddHandler Ticker.Tick, Sub()
+                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                            If f.Modal Then
+                                                Seen.Add(f.Text)
+                                                If answer = DialogResult.OK AndAlso f.AcceptButton IsNot Nothing Then
+                                                    f.AcceptButton.PerformClick()
+                                                Else
+                                                    f.DialogResult = answer
+                                                End If
+                                            End If
+                                        Next
+                                    End Sub
+            Ticker.Start()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Ticker.Dispose()
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Starts the transponder stand-in on Port and keeps the lines it receives.
+    ''' </summary>
+    Public Class Unit
+        Implements IDisposable
+        Public ReadOnly Received As New List(Of String)
+        Private ReadOnly Proc As Process
+
+        Public Sub New(ParamArray args() As String)
+            Dim exe As String = IO.Path.Combine(Root, "stubs/Transponder/bin/Debug/net48/Transponder.exe")
+            Dim info As New ProcessStartInfo("mono", """" & exe & """ " & Port & " " & String.Join(" ", args)) With {
+                .UseShellExecute = False, .RedirectStandardOutput = True}
+            info.EnvironmentVariables.Remove("LD_PRELOAD")
+            Proc = Process.Start(info)
+            Dim ready As New ManualResetEventSlim
+            AddHandler Proc.OutputDataReceived, Sub(s, e)
+                                                     If e.Data Is Nothing Then Return
+                                                     If e.Data.StartsWith("Serving") Then ready.Set()
+                                                     SyncLock Received
+                                                         If e.Data.StartsWith("< ") Then Received.Add(e.Data.Substring(2))
+                                                     End SyncLock
+                                                 End Sub
+            Proc.BeginOutputReadLine()
+            ready.Wait(10000)
+        End Sub
+
+        Public Function Got(ByVal line As String) As Boolean
+            SyncLock Received
+                Return Received.Contains(line)
+            End SyncLock
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Proc.Kill()
+            Proc.WaitForExit()
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Makes and shows the main form, as the program's start does.
+    ''' </summary>
+    Public Function StartForm() As proAIS.FormMain
+        Dim form As New proAIS.FormMain
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+
+    ''' <summary>
+    ''' Picks the stand-in's port and presses Connect, then waits for "Connected".
+    ''' </summary>
+    Public Function Connect() As proAIS.FormMain
+        Dim form As proAIS.FormMain = StartForm()
+        Dim ports As ComboBox = Ctl(Of ComboBox)(form, "ComboBoxCOMPort")
+        ports.SelectedItem = Port
+        Click(form, "ButtonConnect")
+        Assert.True(WaitFor(Function() Ctl(Of ToolStripStatusLabel)(form, "ConnectionStatusLabel").Text = "Connected"), "not connected")
+        Return form
+    End Function
+
+End Module
