@@ -17,6 +17,9 @@ Public Module Harness
 
     Private Function StartWorker() As Thread
         Dim t As New Thread(Sub()
+                                Dim ticker As New Windows.Forms.Timer With {.Interval = 100}
+                                AddHandler ticker.Tick, Sub() CloseDialogs()
+                                ticker.Start()
                                 For Each job As Action In Jobs.GetConsumingEnumerable()
                                     job()
                                 Next
@@ -95,34 +98,44 @@ Public Module Harness
     End Sub
 
     ''' <summary>
-    ''' Closes each dialog the form opens (message boxes and file dialogs) with Answer, keeping
-    ''' their titles. A file dialog takes FileName first.
+    ''' While one lives, each dialog the form opens (message box, file dialog, confirmation) is
+    ''' closed with its answer, and its text kept in Seen. Outside one, dialogs are cancelled, so
+    ''' that no test waits on a dialog.
     ''' </summary>
     Public Class DialogAnswerer
         Implements IDisposable
         Public ReadOnly Seen As New List(Of String)
-        Private ReadOnly Ticker As New Windows.Forms.Timer With {.Interval = 100}
 
         Public Sub New(ByVal answer As DialogResult)
-            AddHandler Ticker.Tick, Sub()
-                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                            If f.Modal Then
-                                                Seen.Add(f.Text)
-                                                If answer = DialogResult.OK AndAlso f.AcceptButton IsNot Nothing Then
-                                                    f.AcceptButton.PerformClick()
-                                                Else
-                                                    f.DialogResult = answer
-                                                End If
-                                            End If
-                                        Next
-                                    End Sub
-            Ticker.Start()
+            Current = Me
+            Me.Answer = answer
         End Sub
 
+        Public ReadOnly Answer As DialogResult
+
         Public Sub Dispose() Implements IDisposable.Dispose
-            Ticker.Dispose()
+            Current = Nothing
         End Sub
     End Class
+
+    Private Current As DialogAnswerer
+
+    Private Sub CloseDialogs()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Modal Then Continue For
+            Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+            If Current Is Nothing Then
+                f.DialogResult = DialogResult.Cancel
+                Continue For
+            End If
+            Current.Seen.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
+            If Current.Answer = DialogResult.OK AndAlso f.AcceptButton IsNot Nothing Then
+                f.AcceptButton.PerformClick()
+            Else
+                f.DialogResult = Current.Answer
+            End If
+        Next
+    End Sub
 
     ''' <summary>
     ''' Starts the transponder stand-in on Port and keeps the lines it receives.
@@ -134,7 +147,7 @@ Public Module Harness
 
         Public Sub New(ParamArray args() As String)
             Dim exe As String = IO.Path.Combine(Root, "stubs/Transponder/bin/Debug/net48/Transponder.exe")
-            Dim info As New ProcessStartInfo("mono", """" & exe & """ " & Port & " " & String.Join(" ", args)) With {
+            Dim info As New ProcessStartInfo("mono", """" & exe & """ " & Port & " " & String.Join(" ", args.Select(Function(a) """" & a & """"))) With {
                 .UseShellExecute = False, .RedirectStandardOutput = True}
             info.EnvironmentVariables.Remove("LD_PRELOAD")
             Proc = Process.Start(info)
@@ -150,14 +163,17 @@ Public Module Harness
             ready.Wait(10000)
         End Sub
 
-        Public Function Got(ByVal line As String) As Boolean
+        ''' <summary>
+        ''' Whether the unit received a line starting with Start.
+        ''' </summary>
+        Public Function Got(ByVal start As String) As Boolean
             SyncLock Received
-                Return Received.Contains(line)
+                Return Received.Any(Function(l) l.StartsWith(start))
             End SyncLock
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
-            Proc.Kill()
+            If Not Proc.HasExited Then Proc.Kill()
             Proc.WaitForExit()
         End Sub
     End Class
