@@ -13,7 +13,7 @@ Public Class ConnectionTests
                      Assert.Equal("38400 Baud", Ctl(Of ToolStripStatusLabel)(form, "ToolStripStatusLabelBaud").Text)
                      Assert.Equal("proAIS - " & Port, form.Text)
                      Assert.True(WaitFor(Function() Ctl(Of Label)(form, "LabelMainSWVer").Text = "3.1.9"), "version")
-                     Ctl(Of TabControl)(form, "TabControl").SelectedTab = Ctl(Of TabPage)(form, "CommandsTab")
+                     SelectTab(form, "CommandsTab")
                      Assert.True(Ctl(Of GroupBox)(form, "GroupBoxSBAS").Visible, "SBAS")
                      Assert.True(unit.Got("$DUAIQ,SER*20"))
                      form.Close()

@@ -93,6 +93,17 @@ Public Module Harness
         control.GetType().GetMethod(onMethod, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, New Object() {args})
     End Sub
 
+    ''' <summary>
+    ''' Shows a tab as a click on it does: the focus leaves the old page and enters the new one.
+    ''' </summary>
+    Public Sub SelectTab(ByVal form As Object, ByVal name As String)
+        Dim tabs As TabControl = Ctl(Of TabControl)(form, "TabControl")
+        Dim old As TabPage = tabs.SelectedTab
+        tabs.SelectedTab = Ctl(Of TabPage)(form, name)
+        Raise(old, "OnLeave", EventArgs.Empty)
+        Raise(tabs.SelectedTab, "OnEnter", EventArgs.Empty)
+    End Sub
+
     Public Sub Click(ByVal form As Object, ByVal name As String)
         Raise(GetMember(form, name), "OnClick", EventArgs.Empty)
     End Sub

@@ -11,8 +11,7 @@ Public Class PlaybackTests
         IO.File.WriteAllLines(log, traffic.Concat(traffic).Concat(traffic))
         OnUi(Sub()
                  Dim form As proAIS.FormMain = StartForm()
-                 Dim tabs As TabControl = Ctl(Of TabControl)(form, "TabControl")
-                 tabs.SelectedTab = Ctl(Of TabPage)(form, "SerialTab")
+                 SelectTab(form, "SerialTab")
                  Ctl(Of OpenFileDialog)(form, "OpenFileDialogUpdate").FileName = log
                  Using New DialogAnswerer(DialogResult.OK)
                      Ctl(Of ToolStripMenuItem)(form, "OpenLogFileToolStripMenuItem").PerformClick()

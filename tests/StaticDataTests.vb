@@ -10,9 +10,8 @@ Public Class StaticDataTests
     End Function
 
     Private Shared Sub Reselect(ByVal form As proAIS.FormMain)
-        Dim tabs As TabControl = Ctl(Of TabControl)(form, "TabControl")
-        tabs.SelectedTab = Ctl(Of TabPage)(form, "GPSTab")
-        tabs.SelectedTab = Ctl(Of TabPage)(form, "StaticTab")
+        SelectTab(form, "GPSTab")
+        SelectTab(form, "StaticTab")
     End Sub
 
     <Fact>
@@ -20,7 +19,7 @@ Public Class StaticDataTests
         Using unit As New Unit("callsign=OLD", "name=OLD NAME", "srmflag=01", "srmcode=11")
             OnUi(Sub()
                      Dim form As proAIS.FormMain = Connect()
-                     Assert.True(WaitFor(Function() Box(form, "MaskedTextBoxName").Text = "OLD NAME"))
+                     Assert.True(WaitFor(Function() Box(form, "MaskedTextBoxName").Text = "OLD NAME" AndAlso Ctl(Of ComboBox)(form, "ComboBoxRS232Baud").Text = "38400"))
                      Assert.True(Ctl(Of RadioButton)(form, "RadioButtonSWSRM").Checked)
                      Assert.True(Ctl(Of RadioButton)(form, "RadioButtonLED_SW").Checked)
                      Assert.Equal("37 Pleasure craft", Ctl(Of ComboBox)(form, "ComboBoxVesselType").Text)
@@ -44,7 +43,8 @@ Public Class StaticDataTests
                      End Using
 
                      Reselect(form)
-                     Assert.True(WaitFor(Function() Not Box(form, "MaskedTextBoxMMSI").Enabled AndAlso Ctl(Of ComboBox)(form, "ComboBoxRS232Baud").Text = "9600"))
+                     Assert.True(WaitFor(Function() Not Box(form, "MaskedTextBoxMMSI").Enabled AndAlso Ctl(Of ComboBox)(form, "ComboBoxRS232Baud").Text = "9600" AndAlso
+                                                  Ctl(Of ComboBox)(form, "ComboBoxVesselType").Text = "36 Sailing" AndAlso Box(form, "MaskedTextBoxDimD").Text = "2"))
                      Assert.Equal("244123456", Box(form, "MaskedTextBoxMMSI").Text)
                      Assert.True(Ctl(Of Button)(form, "ButtonMMSIInfo").Visible)
                      Assert.Equal("TEST BOAT", Box(form, "MaskedTextBoxName").Text)
