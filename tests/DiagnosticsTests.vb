@@ -15,6 +15,8 @@ Public Class DiagnosticsTests
         Using unit As New Unit(IO.Path.Combine(Root, "stubs/traffic.txt"), "led=07", "txs=0011")
             OnUi(Sub()
                      Dim form As proAIS.FormMain = Connect()
+                     ' Polling starts on entering the tab once the software version is known.
+                     Assert.True(WaitFor(Function() Ctl(Of Label)(form, "LabelMainSWVer").Text = "3.1.9"))
                      SelectTab(form, "DiagnosticsTab")
                      Assert.True(WaitFor(Function() Ctl(Of Label)(form, "LabelTxStatusReason").Text <> "" AndAlso Ctl(Of Label)(form, "Label12VPSU").Text <> "?" AndAlso
                                                   Ctl(Of Label)(form, "LabelSerNo").Text <> "?" AndAlso Colour(form, "PicturePowerLED") = Green), "polled")
@@ -58,6 +60,7 @@ Public Class DiagnosticsTests
         Using unit As New Unit("swf=3.1.1")
             OnUi(Sub()
                      Dim form As proAIS.FormMain = Connect()
+                     Assert.True(WaitFor(Function() Ctl(Of Label)(form, "LabelMainSWVer").Text = "3.1.1"))
                      SelectTab(form, "DiagnosticsTab")
                      Pump(2.5)
                      Assert.False(unit.Got("$DUAIQ,LED"))

@@ -124,8 +124,17 @@ Public Module Harness
 
         Public ReadOnly Answer As DialogResult
 
+        ''' <summary>
+        ''' Closed dialogs are released here, since a dialog left to the finalizer breaks Mono's
+        ''' shutdown. A file dialog's form stays with its dialog.
+        ''' </summary>
+        Public ReadOnly Closed As New List(Of Form)
+
         Public Sub Dispose() Implements IDisposable.Dispose
             Current = Nothing
+            For Each f As Form In Closed
+                If f.GetType().DeclaringType IsNot GetType(CommonDialog) Then f.Dispose()
+            Next
         End Sub
     End Class
 
@@ -140,6 +149,7 @@ Public Module Harness
                 Continue For
             End If
             Current.Seen.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
+            Current.Closed.Add(f)
             If Current.Answer = DialogResult.OK AndAlso f.AcceptButton IsNot Nothing Then
                 f.AcceptButton.PerformClick()
             Else
