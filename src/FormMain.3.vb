@@ -151,7 +151,8 @@ Partial Public Class FormMain
         TimerSRM.Enabled = False
 
         Try
-            serialLogStream.Close()
+            ' Closing the writer flushes the lines it still holds, then closes the stream.
+            serialLogStreamWriter.Close()
             log_sr.Close()
         Catch ex
             ' No log file stream activated

@@ -45,7 +45,7 @@ Public Module Harness
                              done.Set()
                          End Try
                      End Sub)
-            done.Wait()
+            Assert.True(done.Wait(TimeSpan.FromMinutes(2)), "the form thread did not finish")
         End Using
         If failure IsNot Nothing Then failure.Throw()
     End Sub
