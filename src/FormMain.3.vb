@@ -551,7 +551,8 @@ Partial Public Class FormMain
             If ((NewData.StartsWith("!AIVDO,1,1,,A,")) Or (NewData.StartsWith("!AIVDO,1,1,,B,"))) Then
                 NewData = "    " + NewData
             End If
-            TextBoxConsole.AppendText(NewData + vbCr + vbLf)
+            ' ReadLine leaves the CR of the unit's CR LF; Mono's TextBox stops drawing at it.
+            TextBoxConsole.AppendText(NewData.TrimEnd(ChrW(13)) + vbCr + vbLf)
         End If
 
     End Sub

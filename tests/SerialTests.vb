@@ -21,6 +21,8 @@ Public Class SerialTests
                      Click(form, "ButtonSerialSend")
                      Assert.True(WaitFor(Function() console.Text.Contains("$PSRT,010,,,000000000*")))
                      Assert.True(unit.Got("$DUAIQ,010*55"))
+                     ' A CR left by ReadLine would stop Mono's TextBox from drawing.
+                     Assert.DoesNotContain(vbCr & vbCr, console.Text)
                      Assert.True(WaitFor(Function() console.Text.Contains("    !AIVDO,1,1,,A,")))
 
                      Click(form, "ButtonPause")
