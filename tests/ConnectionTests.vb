@@ -48,6 +48,25 @@ Public Class ConnectionTests
     End Sub
 
     <Fact>
+    Public Sub AUnitThatDoesNotAnswerIsGivenUpAfterTenTries()
+        Using unit As New Unit("power=off")
+            OnUi(Sub()
+                     Dim form As proAIS.FormMain = StartForm()
+                     Ctl(Of ComboBox)(form, "ComboBoxCOMPort").SelectedItem = Port
+                     Click(form, "ButtonConnect")
+                     Assert.Equal("Connecting", Ctl(Of ToolStripStatusLabel)(form, "ConnectionStatusLabel").Text)
+                     Using answers As New DialogAnswerer(DialogResult.OK)
+                         Assert.True(WaitFor(Function() answers.Seen.Count > 0, 15))
+                         Assert.Equal("No unit detected on " & Port & ". Please check the connections.", answers.Seen(0))
+                     End Using
+                     Assert.Equal("Disconnected", Ctl(Of ToolStripStatusLabel)(form, "ConnectionStatusLabel").Text)
+                     Assert.Equal(10, unit.Received.Where(Function(l) l = "$DUAIQ,SSD*20").Count())
+                     form.Close()
+                 End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub APortThatDoesNotOpenIsReported()
         Dim unit As New Unit()
         OnUi(Sub()

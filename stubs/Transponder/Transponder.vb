@@ -6,7 +6,8 @@
 '
 '   mono Transponder.exe /dev/ttyUSB9 [traffic file] [key=value ...]
 '
-' Each key=value replaces one item of the state below, e.g. mmsi=123456789 or swf=3.1.4.
+' Each key=value replaces one item of the state below, e.g. mmsi=123456789 or swf=3.1.4;
+' power=off gives a unit that answers nothing.
 Imports System.Runtime.InteropServices
 Imports System.Threading
 
@@ -42,7 +43,7 @@ Module Transponder
         {"type", "37"}, {"srmflag", "00"}, {"srmcode", "00"}, {"vendor", "@@@@@@@"}, {"ven", "AB,12,345678"},
         {"ser", "0D36"}, {"swf", "3.1.9"}, {"fpga", "12"}, {"sno", "SN12345678"}, {"led", "01"},
         {"adc", "10,2,60,58,256,213,0168"}, {"txs", "0000"}, {"alm", "00"}, {"ger", "00"}, {"pwr", "01"},
-        {"rate", "18,01"}, {"sbas", "00"}, {"stxtflag", "00"}, {"stxt", "MAYDAY MAYDAY"}, {"gpsdata", "0"}}
+        {"rate", "18,01"}, {"sbas", "00"}, {"stxtflag", "00"}, {"stxt", "MAYDAY MAYDAY"}, {"gpsdata", "0"}, {"power", "on"}}
 
     Private Master As Integer
     Private ReadOnly WriteLock As New Object
@@ -113,6 +114,7 @@ Module Transponder
     Private Sub Receive(ByVal line As String)
         If line = "" Then Return
         Console.WriteLine("< " & line)
+        If State("power") = "off" Then Return
         If TrafficFile <> "" AndAlso Traffic Is Nothing Then
             Traffic = New Thread(AddressOf PlayTraffic) With {.IsBackground = True}
             Traffic.Start()
