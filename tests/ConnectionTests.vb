@@ -52,8 +52,7 @@ Public Class ConnectionTests
         Using unit As New Unit("power=off")
             OnUi(Sub()
                      Dim form As proAIS.FormMain = StartForm()
-                     Ctl(Of ComboBox)(form, "ComboBoxCOMPort").SelectedItem = Port
-                     Click(form, "ButtonConnect")
+                     PressConnect(form)
                      Assert.Equal("Connecting", Ctl(Of ToolStripStatusLabel)(form, "ConnectionStatusLabel").Text)
                      Using answers As New DialogAnswerer(DialogResult.OK)
                          Assert.True(WaitFor(Function() answers.Seen.Count > 0, 15))

@@ -209,14 +209,27 @@ Public Module Harness
         Return form
     End Function
 
+    Public Sub PressConnect(ByVal form As proAIS.FormMain)
+        Ctl(Of ComboBox)(form, "ComboBoxCOMPort").SelectedItem = Port
+        Click(form, "ButtonConnect")
+    End Sub
+
+    ''' <summary>
+    ''' File > Open log file, with Log chosen in the file dialog.
+    ''' </summary>
+    Public Sub PlayLog(ByVal form As proAIS.FormMain, ByVal log As String)
+        Ctl(Of OpenFileDialog)(form, "OpenFileDialogUpdate").FileName = log
+        Using New DialogAnswerer(DialogResult.OK)
+            Ctl(Of ToolStripMenuItem)(form, "OpenLogFileToolStripMenuItem").PerformClick()
+        End Using
+    End Sub
+
     ''' <summary>
     ''' Picks the stand-in's port and presses Connect, then waits for "Connected".
     ''' </summary>
     Public Function Connect() As proAIS.FormMain
         Dim form As proAIS.FormMain = StartForm()
-        Dim ports As ComboBox = Ctl(Of ComboBox)(form, "ComboBoxCOMPort")
-        ports.SelectedItem = Port
-        Click(form, "ButtonConnect")
+        PressConnect(form)
         Assert.True(WaitFor(Function() Ctl(Of ToolStripStatusLabel)(form, "ConnectionStatusLabel").Text = "Connected"), "not connected")
         Return form
     End Function

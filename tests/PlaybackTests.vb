@@ -12,10 +12,7 @@ Public Class PlaybackTests
         OnUi(Sub()
                  Dim form As proAIS.FormMain = StartForm()
                  SelectTab(form, "SerialTab")
-                 Ctl(Of OpenFileDialog)(form, "OpenFileDialogUpdate").FileName = log
-                 Using New DialogAnswerer(DialogResult.OK)
-                     Ctl(Of ToolStripMenuItem)(form, "OpenLogFileToolStripMenuItem").PerformClick()
-                 End Using
+                 PlayLog(form, log)
                  Assert.True(Ctl(Of Label)(form, "LabelPlayBackMode").Visible)
                  Assert.Equal("Close file", Ctl(Of Button)(form, "ButtonDisconnect").Text)
                  Assert.False(Ctl(Of Button)(form, "ButtonSerialSend").Enabled)

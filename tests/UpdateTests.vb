@@ -53,10 +53,7 @@ Public Class UpdateTests
     Public Sub NoUpdateWhilePlayingAFile()
         OnUi(Sub()
                  Dim form As proAIS.FormMain = StartForm()
-                 Ctl(Of OpenFileDialog)(form, "OpenFileDialogUpdate").FileName = IO.Path.Combine(Root, "stubs/traffic.txt")
-                 Using New DialogAnswerer(DialogResult.OK)
-                     Ctl(Of ToolStripMenuItem)(form, "OpenLogFileToolStripMenuItem").PerformClick()
-                 End Using
+                 PlayLog(form, IO.Path.Combine(Root, "stubs/traffic.txt"))
                  SelectTab(form, "UpdateTab")
                  Assert.False(Ctl(Of Button)(form, "ButtonUpdateFile").Enabled)
                  Assert.Equal("Updates need a connected unit at 38400 baud", Ctl(Of Label)(form, "LabelUpdateMsg").Text)
