@@ -128,6 +128,8 @@ Partial Public Class FormMain
 
     Private Sub FormMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim ex As Exception
+        ' An empty MMSI box holding the focus cancels its Validating, which reaches here as e.Cancel
+        e.Cancel = False
         If SerialPort1.IsOpen Then
             ' Prevent further data reception
             Try

@@ -52,4 +52,15 @@ Public Class OptionsTests
         Assert.Contains("*", IO.File.ReadAllText(log).Replace("proAIS Log started", ""))
     End Sub
 
+    <Fact>
+    Public Sub ExitClosesWhileTheEmptyMMSIBoxHoldsTheFocus()
+        OnUi(Sub()
+                 Dim form As proAIS.FormMain = StartForm()
+                 ' Mono leaves the focus here at start; set it so where the test process does not.
+                 form.ActiveControl = Ctl(Of MaskedTextBox)(form, "MaskedTextBoxMMSI")
+                 Ctl(Of ToolStripMenuItem)(form, "ExitToolStripMenuItem").PerformClick()
+                 Assert.True(form.IsDisposed)
+             End Sub)
+    End Sub
+
 End Class
