@@ -270,9 +270,11 @@ Public Class Vessel
         'Convert the fractional part to minutes  & return as a string
         dMins = (Degs - iDegs) * 60
         ' Truncation is toward zero, so a negative coordinate leaves a negative fraction; the sign
-        ' stays on the degrees and the minutes are made positive.
+        ' stays on the degrees and the minutes are made positive. Between -1 and 0 the whole
+        ' degrees are 0, so the sign is written before them, as "-0°30".
         If System.Math.Sign(dMins) = -1 Then dMins *= -1
         sDegs = CStr(iDegs) & "°" & CStr(System.Math.Round(dMins, 4))
+        If Degs < 0 And iDegs = 0 Then sDegs = "-" & sDegs
         'Check for not available
         If CoordType = "Lat" And (iDegs = -91 Or iDegs = 91) Then
             sDegs = "Not available"
@@ -302,8 +304,9 @@ Public Class VesselCollection
 
         End Get
         Set(ByVal Value As Vessel)
-            ' The key is removed before the add so an MMSI already in the table is replaced
-            ' instead of throwing.
+            ' The replaced vessel's key goes first. The key is removed before the add so an MMSI
+            ' already in the table is replaced instead of throwing.
+            MMSIHashTable.Remove(CType(List(index), Vessel).MMSI)
             List(index) = Value
             'Update the Hashtable
             MMSIHashTable.Remove(Value.MMSI)

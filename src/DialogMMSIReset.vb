@@ -1,10 +1,8 @@
 Public Class DialogMMSIReset
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        ' DialogResult is set before the box is cleared, so the caller sees OK but cannot read the
-        ' password.
+        ' The password is left in the box for the caller to read after OK.
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
-        TextBoxPwd.Text = ""
         Me.Close()
     End Sub
 
@@ -15,7 +13,7 @@ Public Class DialogMMSIReset
     End Sub
 
     Private Sub TextBoxPwd_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxPwd.TextChanged
-
+        OK_Button.Enabled = (TextBoxPwd.Text <> "")
     End Sub
 
     Private Sub DialogMMSIReset_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

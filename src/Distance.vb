@@ -47,8 +47,9 @@ Public Class Distance
         rTemp += x
         x = Math.Sin(PointPair.MyLat) * Math.Sin(PointPair.OtherLat)
         rTemp += x
-        ' A 1 degree arc (0.01745 rad) times 3443.9 gives about 60.1 NM.
-        rTemp = Math.Acos(rTemp) * RadiusOfEarth
+        ' A 1 degree arc (0.01745 rad) times 3443.9 gives about 60.1 NM. Rounding can lift the
+        ' sum of equal positions just above 1, where Acos gives NaN, so it is held at 1.
+        rTemp = Math.Acos(Math.Min(rTemp, 1.0)) * RadiusOfEarth
         Return rTemp
 
     End Function

@@ -513,7 +513,8 @@ Partial Public Class FormMain
         End If
 
         '*** Log incoming data
-        If SerialLogState Then
+        ' A failed read hands on Nothing, which is not logged.
+        If SerialLogState And IncomingData IsNot Nothing Then
             ' Write the string to the file. 
             serialLogStreamWriter.WriteLine(IncomingData + vbCr)
 
@@ -533,7 +534,7 @@ Partial Public Class FormMain
         ' Send command to serial port appending the NMEA 0183 <CR><LF> endings
 
         If SerialPort1.IsOpen Then
-            SerialPort1.WriteLine(command + vbCrLf)
+            SerialPort1.Write(command + vbCrLf)
             Return True
         Else
             Return False

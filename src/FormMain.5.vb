@@ -616,11 +616,11 @@ Partial Public Class FormMain
                 Dim slashpos As Integer
                 slashpos = OpenFileDialogUpdate.FileName.LastIndexOf("\")
                 ' With no backslash, LastIndexOf gives -1 and the full name is shown. The file is
-                ' accepted only if its second and last lines start with ':', so a trailing blank
-                ' line causes rejection.
+                ' accepted only if it has two lines or more and its second and last lines start
+                ' with ':', so a trailing blank line causes rejection.
                 CurrentFilename = OpenFileDialogUpdate.FileName.Substring(slashpos + 1) 'strip off file path as filenames are unique, just display this
                 'check if file is OK by checking start of some of the lines
-                If (UpdateHex(1).StartsWith(":") And UpdateHex(UpdateHex.Length - 1).StartsWith(":")) Then
+                If UpdateHex.Length > 1 AndAlso (UpdateHex(1).StartsWith(":") And UpdateHex(UpdateHex.Length - 1).StartsWith(":")) Then
                     LabelUpdateMsg.Text = My.Resources.proAISFormStrings.strReady_to_start & CurrentFilename
                     ButtonStartUpdate.Enabled = True 'ok so allow update
                 Else
@@ -705,7 +705,7 @@ Partial Public Class FormMain
                 If (SerialPort1.IsOpen) Then
                     ' The state only advances when the port is open. Otherwise it stays at
                     ' SendBootPass.
-                    SerialPort1.WriteLine("$PSRT,013,,,[[KanDLe]]" & vbNewLine)
+                    SerialPort1.Write("$PSRT,013,,,[[KanDLe]]" & vbNewLine)
                     CurrentUpdateState = UpdateState.WaitBootResponse
                 End If
 
@@ -777,7 +777,7 @@ Partial Public Class FormMain
         'deal with ool backup bootloader - main reset command implemented in TX f/w 5 ?6
         If (CurrentUpdateState = UpdateState.SendAppCmd) Then
             'try erase commmand
-            SerialPort1.WriteLine(":00000005FB" & vbNewLine)
+            SerialPort1.Write(":00000005FB" & vbNewLine)
             ' Stopping here makes the timer fire once per start, so the record is not resent on
             ' every interval.
             TimerSWUpdate.Stop()
@@ -786,7 +786,7 @@ Partial Public Class FormMain
         End If
 
         If (CurrentUpdateState = UpdateState.WaitSecondPowerCycle) Then
-            SerialPort1.WriteLine(":0000000EF2" & vbNewLine)
+            SerialPort1.Write(":0000000EF2" & vbNewLine)
             ' The state is left at WaitSecondPowerCycle, so this stop is what prevents the reset
             ' record from repeating.
             TimerSWUpdate.Stop()

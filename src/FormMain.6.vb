@@ -81,7 +81,7 @@ Partial Public Class FormMain
             ' With nothing selected the vessel type falls back to "36".
             newStaticData.VesselType = "36"
         End If
-        newStaticData.VesselType.PadLeft(3, "0"c)
+        newStaticData.VesselType = newStaticData.VesselType.PadLeft(3, "0"c)
         NMEASentence = ComposeNMEAVSD(newStaticData)
         SendCommand("$PSRT,012,,,(--QuaRk--)*4B")
         SendCommand(NMEASentence)
@@ -127,10 +127,9 @@ Partial Public Class FormMain
                          MainFormName, MessageBoxButtons.OK, _
                          MessageBoxIcon.Information)
 
-        ' These two lines go straight to the port rather than through SendCommand. WriteLine adds
-        ' the port's NewLine after the text, so the first line ends with the explicit CR LF and
-        ' then NewLine as well.
-        SerialPort1.WriteLine("$PSRT,012,,,(--QuaRk--)*4B" & vbCrLf)
+        ' These two lines go straight to the port rather than through SendCommand. The first ends
+        ' with its explicit CR LF, the second with the port's NewLine.
+        SerialPort1.Write("$PSRT,012,,,(--QuaRk--)*4B" & vbCrLf)
         SerialPort1.WriteLine("$PSRT,ALM,0001*44")
 
         SendBaudUpdate()

@@ -65,7 +65,8 @@ Partial Public Class FormMain
         ' Disabling here makes the timer fire once per send. With its default AutoReset it would
         ' otherwise keep firing.
         TimerSRM.Enabled = False
-        ButtonSendSRM.Enabled = True
+        ' In silent mode the button stays disabled, as ButtonSilentEnable_Click left it.
+        ButtonSendSRM.Enabled = ButtonSilentEnable.Enabled
     End Sub
 
     ''' <summary>

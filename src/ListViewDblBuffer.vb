@@ -44,8 +44,7 @@ Friend Class ListViewItemComparer
             Case Else
 
                 Try
-                    ' If either text is not numeric, the exception leaves the result at -1, which
-                    ' becomes 1 when the order is descending.
+                    ' If either text is not numeric, the texts are compared as text instead.
                     If CDbl(text1) > CDbl(text2) Then
                         returnVal = 1
                     ElseIf CDbl(text1) < CDbl(text2) Then
@@ -54,7 +53,7 @@ Friend Class ListViewItemComparer
                         returnVal = 0
                     End If
                 Catch e As Exception
-
+                    returnVal = [String].Compare(text1, text2)
                 End Try
         End Select
         If order = SortOrder.Descending Then

@@ -676,8 +676,9 @@ Public Class VDL
     End Function
 
     ''' <summary>
-    ''' Group assignment with two longitude/latitude pairs (18 and 17 signed bits each), passed
-    ''' through the same ConvertDegree scaling as the full positions.
+    ''' Group assignment with two longitude/latitude pairs (18 and 17 signed bits each). The corners
+    ''' are in 1/10 minute, not the 1/10000 minute of the full positions, so ConvertDegree's result
+    ''' is scaled by 1000.
     ''' </summary>
     Public Function ParseMessage23(ByVal BinString As String) As VDLMsg23
 
@@ -690,16 +691,16 @@ Public Class VDL
             ParseMessage23.MMSI = CStr(Bin.Conversion.BinToUInt(BinString.Substring(8, 30)))
             ParseMessage23.Spare1 = CStr(Bin.Conversion.BinToUInt(BinString.Substring(38, 2)))
             ParseMessage23.Long1 = Bin.Conversion.BinToInt(BinString.Substring(40, 18))
-            ParseMessage23.Long1 = ConvertDegree(CInt(ParseMessage23.Long1))
+            ParseMessage23.Long1 = ConvertDegree(CInt(ParseMessage23.Long1)) * 1000
             ParseMessage23.Long1 = Math.Round(ParseMessage23.Long1, 5)
             ParseMessage23.Lat1 = Bin.Conversion.BinToInt(BinString.Substring(58, 17))
-            ParseMessage23.Lat1 = ConvertDegree(CInt(ParseMessage23.Lat1))
+            ParseMessage23.Lat1 = ConvertDegree(CInt(ParseMessage23.Lat1)) * 1000
             ParseMessage23.Lat1 = Math.Round(ParseMessage23.Lat1, 5)
             ParseMessage23.Long2 = Bin.Conversion.BinToInt(BinString.Substring(75, 18))
-            ParseMessage23.Long2 = ConvertDegree(CInt(ParseMessage23.Long2))
+            ParseMessage23.Long2 = ConvertDegree(CInt(ParseMessage23.Long2)) * 1000
             ParseMessage23.Long2 = Math.Round(ParseMessage23.Long2, 5)
             ParseMessage23.Lat2 = Bin.Conversion.BinToInt(BinString.Substring(93, 17))
-            ParseMessage23.Lat2 = ConvertDegree(CInt(ParseMessage23.Lat2))
+            ParseMessage23.Lat2 = ConvertDegree(CInt(ParseMessage23.Lat2)) * 1000
             ParseMessage23.Lat2 = Math.Round(ParseMessage23.Lat2, 5)
             ParseMessage23.Station = CInt(Bin.Conversion.BinToUInt(BinString.Substring(110, 4)))
             ParseMessage23.Type = CInt(Bin.Conversion.BinToUInt(BinString.Substring(114, 8)))

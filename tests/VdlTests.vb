@@ -29,6 +29,38 @@ Public Class VdlTests
     End Sub
 
     <Fact>
+    Public Sub GroupAssignmentCornersAreInTenthsOfAMinute()
+        ' 4.5°E 52.1°N and 70.25°W 33.5°S, in 1/10 minute.
+        Dim bits As String = Bin.Conversion.IntToBin(23, 6) & "00" & Bin.Conversion.IntToBin(2442000, 30) & "00" & Bin.Conversion.IntToBin(2700, 18) & Bin.Conversion.IntToBin(31260, 17) &
+                             Bin.Conversion.IntToBin(-42150, 18) & Bin.Conversion.IntToBin(-20100, 17) & New String("0"c, 50)
+        Dim msg As VDL.VDLMsg23 = Conv.ParseMessage23(bits)
+        Assert.Equal(4.5, msg.Long1, 5)
+        Assert.Equal(52.1, msg.Lat1, 5)
+        Assert.Equal(-70.25, msg.Long2, 5)
+        Assert.Equal(-33.5, msg.Lat2, 5)
+    End Sub
+
+    <Fact>
+    Public Sub AVesselJustWestAndSouthKeepsItsSignAndOneAtOurFixIsAtNoDistance()
+        Dim near As New Vessel("244123456", 0, 0, "-0.5", "-0.25")
+        Assert.Equal("-0°30", near.LatDegrees)
+        Assert.Equal("-0°15", near.LonDegrees)
+        ' Here the cosines sum to just above 1.
+        Dim here As New Vessel("244123457", 0, 0, "1", "1")
+        here.CalcMyDistance(1, 1)
+        Assert.Equal(0.0, here.Distance)
+    End Sub
+
+    <Fact>
+    Public Sub AVesselReplacedInTheListIsNoLongerFoundByItsMmsi()
+        Dim list As New VesselCollection
+        list.Add(New Vessel("244123456", 0, 0, "52", "4"))
+        list(0) = New Vessel("244123457", 0, 0, "52", "4")
+        Assert.True(list("244123456").IsEmpty)
+        Assert.Equal(0, list.GetIndex("244123457"))
+    End Sub
+
+    <Fact>
     Public Sub TwoSentenceStaticDataIsJoinedAndItsTextDecoded()
         Assert.Equal("", Conv.MultiPartMessage(2, 1, 3, "53`l7@02;=`10C7;?@0pu9@R1=@580000000"))
         Dim joined As String = Conv.MultiPartMessage(2, 2, 3, "0016000004000<TSm51DQ0C@00000000000")
