@@ -79,7 +79,7 @@ Partial Public Class FormMain
         Dim RS422outBits As String
         Dim Serconfig As String
         Dim Convertedconfig As String
-        Dim PcFmt As String
+        Dim SerSentence As String
         Dim RS422inBaud As Integer
         Dim RS232Baud As Integer
         Dim RS422outBaud As Integer
@@ -111,15 +111,15 @@ Partial Public Class FormMain
         Convertedconfig = Bin.Conversion.BinToHex(Serconfig)
         ' Example: input 4800 (3), RS232 index 1 (4) and output index 0 (3) give 011 100 1 00 011
         ' 1 1 0, which is 15 bits before hex conversion.
-        PcFmt = "$PSRT,SER,,," & Convertedconfig & "*"
+        SerSentence = "$PSRT,SER,,," & Convertedconfig & "*"
         ' The '*' is appended before the checksum is taken, because the checksum follows it in the
         ' sent sentence.
-        PcFmt = PcFmt & CalcNMEAChkSum(PcFmt)
+        SerSentence = SerSentence & CalcNMEAChkSum(SerSentence)
 
         ' The sentence is always built, but it is sent only while the port is open.
         If SerialPort1.IsOpen Then
             SendCommand("$PSRT,012,,,(--QuaRk--)*4B")  'unlock
-            SendCommand(PcFmt)
+            SendCommand(SerSentence)
         End If
 
     End Sub

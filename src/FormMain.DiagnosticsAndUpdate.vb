@@ -486,23 +486,23 @@ Partial Public Class FormMain
     End Sub
 
     Public Sub UpdateAlarmDisplay()
-        Dim LoopTemp1 As Integer
+        Dim AlarmIndex As Integer
         ' The list box is matched by display name, so two alarms with the same name would share
         ' one entry.
-        For LoopTemp1 = 0 To 13
-            If (AlarmState(LoopTemp1) = True) Then
+        For AlarmIndex = 0 To 13
+            If (AlarmState(AlarmIndex) = True) Then
                 'the item should be displayed - is it there already
-                If (Not ListBoxAlarms.Items.Contains(AlarmName(LoopTemp1))) Then
+                If (Not ListBoxAlarms.Items.Contains(AlarmName(AlarmIndex))) Then
                     'not there already so add it
-                    ListBoxAlarms.Items.Add(AlarmName(LoopTemp1))
+                    ListBoxAlarms.Items.Add(AlarmName(AlarmIndex))
                 End If
             Else
                 'the item is not active so remove it - is it there already?
-                If (ListBoxAlarms.Items.Contains(AlarmName(LoopTemp1))) Then
-                    ListBoxAlarms.Items.Remove(AlarmName(LoopTemp1))
+                If (ListBoxAlarms.Items.Contains(AlarmName(AlarmIndex))) Then
+                    ListBoxAlarms.Items.Remove(AlarmName(AlarmIndex))
                 End If
             End If
-        Next LoopTemp1
+        Next AlarmIndex
     End Sub
 
     Private Sub GPSTab_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles GPSTab.Enter

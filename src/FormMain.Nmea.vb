@@ -400,7 +400,7 @@ Partial Public Class FormMain
 
         Dim ALMConfig As String
         Dim GPSRateConfig As String
-        Dim ensIDs() As String
+        Dim VersionParts() As String
         Dim AppendedVendor As String
         Dim TXStatusConfig As Integer
         Dim SAR As Integer
@@ -424,22 +424,22 @@ Partial Public Class FormMain
                 ' Field 2 is a dotted version, major.variant, optionally followed by revision and
                 ' dev. "3.1.4" gives major 3, variant 1, revision 4, dev 0. With fewer than two
                 ' parts, major, variant and revision keep their previous values.
-                ensIDs = PSRTString(2).Split("."c)
-                If ensIDs.Length > 3 Then
-                    CurrentVersionInfo.AISSWVerDev = CInt(ensIDs(3))
+                VersionParts = PSRTString(2).Split("."c)
+                If VersionParts.Length > 3 Then
+                    CurrentVersionInfo.AISSWVerDev = CInt(VersionParts(3))
                 Else
                     CurrentVersionInfo.AISSWVerDev = 0
                 End If
-                If ensIDs.Length >= 2 Then
-                    CurrentVersionInfo.AISSWVerMaj = CInt(ensIDs(0))
-                    CurrentVersionInfo.AISSWVariant = CInt(ensIDs(1))
-                    If ensIDs.Length > 2 Then
-                        CurrentVersionInfo.AISSWVerRev = CInt(ensIDs(2))
+                If VersionParts.Length >= 2 Then
+                    CurrentVersionInfo.AISSWVerMaj = CInt(VersionParts(0))
+                    CurrentVersionInfo.AISSWVariant = CInt(VersionParts(1))
+                    If VersionParts.Length > 2 Then
+                        CurrentVersionInfo.AISSWVerRev = CInt(VersionParts(2))
                     Else
                         CurrentVersionInfo.AISSWVerRev = 0
                     End If
-                    If ensIDs.Length > 3 Then
-                        CurrentVersionInfo.AISSWVerDev = CInt(ensIDs(3))
+                    If VersionParts.Length > 3 Then
+                        CurrentVersionInfo.AISSWVerDev = CInt(VersionParts(3))
                     Else
                         CurrentVersionInfo.AISSWVerDev = 0
                     End If

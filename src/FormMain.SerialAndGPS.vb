@@ -723,15 +723,15 @@ Partial Public Class FormMain
 
     Private Sub ParseGPSString(ByVal GPSSentence() As String)
 
-        Dim CurrentSV, SignalNum As Integer
-        Dim NumSV As Integer
-        Dim NumCronta, Croffset As Integer
-        Dim GVSLine As String
+        Dim CurrentSV, SentenceNum As Integer
+        Dim NumSentences As Integer
+        Dim NumSVInSentence, EmptySlots As Integer
+        Dim SentenceType As String
 
-        GVSLine = GPSSentence(0)
+        SentenceType = GPSSentence(0)
 
         ' Extract time of fix data if active
-        If GVSLine = "$GPRMC" Or GVSLine = "$GNRMC" Then
+        If SentenceType = "$GPRMC" Or SentenceType = "$GNRMC" Then
 
             ' Only status "A", a valid fix, updates anything. Any other status leaves the previous
             ' fix shown in the labels.
@@ -806,22 +806,22 @@ Partial Public Class FormMain
 
             End If
 
-        ElseIf GVSLine = "$GPGSV" Or GVSLine = "$GLGSV" Then
+        ElseIf SentenceType = "$GPGSV" Or SentenceType = "$GLGSV" Then
             ' Extract GPS Satellite in View data
             '$GPGSV,5,4,14,08,,,25,09,,,27,10,,,27,11,,,37*75
             '$GPGSV,3,3,09,10,20,100,39,12,21,147,40,14,46,349,42*45
             ' Errors with large packets as the last set are wrong!
 
-            NumSV = Val(GPSSentence(1)) 'Number of sentences
-            SignalNum = Val(GPSSentence(2)) 'Current sentence
+            NumSentences = Val(GPSSentence(1)) 'Number of sentences
+            SentenceNum = Val(GPSSentence(2)) 'Current sentence
             ' $GLGSV fills the GLONASS slots the same way.
             Dim GSVData() As GPSGSVData = CurrentGSVData
-            If GVSLine = "$GLGSV" Then GSVData = CurrentGLGSVData
+            If SentenceType = "$GLGSV" Then GSVData = CurrentGLGSVData
 
             '4 satellites per sentence.  
             ' 3 sentences + first 2 sats of last sentence
 
-            If SignalNum = 1 Then ' All sat to 0 to remove any no longer avaialable
+            If SentenceNum = 1 Then ' All sat to 0 to remove any no longer avaialable
                 ' The first sentence of a cycle zeroes all 17 slots, indices 0 to 16, so
                 ' satellites that dropped out of view leave no bar. GSVData must hold at
                 ' least 17 entries.
@@ -832,38 +832,38 @@ Partial Public Class FormMain
             End If
 
             Dim InView As Integer = Val(GPSSentence(3))
-            If GVSLine = "$GLGSV" Then NumGLSVInView = InView Else NumSVInView = InView
+            If SentenceType = "$GLGSV" Then NumGLSVInView = InView Else NumSVInView = InView
 
             ' Only parse valid ones...but is the id here always the PRN?
-            If SignalNum = NumSV Then 'last set is often odd
+            If SentenceNum = NumSentences Then 'last set is often odd
                 ' Worked example for the last sentence of a cycle: with 3 sentences and 9
-                ' satellites in view, Croffset is 12 - 9 = 3, so NumCronta is 1 and only the first
-                ' satellite block of that sentence is read. This assumes InView is at least
-                ' (NumSV - 1) * 4 + 1, so that NumCronta stays between 1 and 4.
-                Croffset = (NumSV * 4) ' * 4 = offset into array
+                ' satellites in view, EmptySlots is 12 - 9 = 3, so NumSVInSentence is 1 and only
+                ' the first satellite block of that sentence is read. This assumes InView is at
+                ' least (NumSentences - 1) * 4 + 1, so that NumSVInSentence stays between 1 and 4.
+                EmptySlots = (NumSentences * 4) ' * 4 = offset into array
 
-                Croffset = Croffset - InView
+                EmptySlots = EmptySlots - InView
 
-                NumCronta = 4 - Croffset
+                NumSVInSentence = 4 - EmptySlots
             Else
-                NumCronta = 4
+                NumSVInSentence = 4
             End If
 
-            For CurrentSV = 0 To NumCronta - 1
+            For CurrentSV = 0 To NumSVInSentence - 1
                 ' Sentence n fills slots (n - 1) * 4 to (n - 1) * 4 + 3. Block k has its ID at
                 ' field 4 * (k + 1) and its C/No at three fields later. For example, block 0 uses
                 ' fields 4 and 7, and block 3 uses fields 16 and 19.
-                GSVData((SignalNum - 1) * 4 + CurrentSV).SVid = Val(GPSSentence(4 * (CurrentSV + 1)))
+                GSVData((SentenceNum - 1) * 4 + CurrentSV).SVid = Val(GPSSentence(4 * (CurrentSV + 1)))
                 ' Currently overwirites last value
-                GSVData((SignalNum - 1) * 4 + CurrentSV).SVcno = Val(GPSSentence(4 * (CurrentSV + 1) + 3))
+                GSVData((SentenceNum - 1) * 4 + CurrentSV).SVcno = Val(GPSSentence(4 * (CurrentSV + 1) + 3))
 
             Next CurrentSV
 
             ' Update signal inview image once all vales updated
-            If SignalNum = NumSV Then ' always the last one
+            If SentenceNum = NumSentences Then ' always the last one
                 ' The chart is redrawn only after the last sentence, so it never shows a cycle
                 ' that is only partly overwritten.
-                GPSGraphUpdate(If(GVSLine = "$GLGSV", "GLONASS", "GPS"))
+                GPSGraphUpdate(If(SentenceType = "$GLGSV", "GLONASS", "GPS"))
             End If
 
             ' Update GUI
@@ -871,13 +871,13 @@ Partial Public Class FormMain
             LabelSVInUseData.Text = CStr(NumSVInUse)
             LabelSVInViewData.Text = CStr(NumSVInView)
 
-        ElseIf GVSLine = "$GPGSA" Or GVSLine = "$GNGSA" Then
+        ElseIf SentenceType = "$GPGSA" Or SentenceType = "$GNGSA" Then
             ' Get GPS sat id currently in use
             ' $GPGSA,A,3,30,27,13,26,04,17,32,,,,,,1.31,0.81,1.03*3B
             ' A $GNGSA lists one system: GLONASS when its ids are 65 and above, else GPS.
 
             For SVnum = 3 To 14
-                If GVSLine = "$GNGSA" And Val(GPSSentence(3)) >= 65 Then
+                If SentenceType = "$GNGSA" And Val(GPSSentence(3)) >= 65 Then
                     CurrentGLGSAData(SVnum - 3) = Val(GPSSentence(SVnum))
                 Else
                     CurrentGSAData(SVnum - 3) = Val(GPSSentence(SVnum))
@@ -885,12 +885,12 @@ Partial Public Class FormMain
                 End If
             Next
 
-        ElseIf GVSLine = "$GPGGA" Or GVSLine = "$GNGGA" Then
+        ElseIf SentenceType = "$GPGGA" Or SentenceType = "$GNGGA" Then
             ' Get number of SV in use
             NumSVInUse = Val(GPSSentence(7))
 
 
-        ElseIf GVSLine = "$GPTXT" Then
+        ElseIf SentenceType = "$GPTXT" Then
             ' Get txt core version
             ' $GPTXT,01,01,36,SW=EXT CORE 3.0.1.35 (7eb31),*3E
             If GPSSentence(4).Contains("ROM CORE") Then  'GPS and GLONASS versions
