@@ -316,7 +316,7 @@ Partial Public Class FormMain
     Private Sub ParseAIVDOString(ByVal AIVDOSentence() As String)
         ' This counts comma-separated fields, not fragments. Only sentences with exactly 7 fields
         ' and a channel are handled.
-        Dim FragmentCount As Integer = CInt(AIVDOSentence.Length)
+        Dim FragmentCount As Integer = AIVDOSentence.Length
         If FragmentCount = 7 Then
             If AIVDOSentence(4) <> "" Then 'Only add if we really have a Tx Channel Code
                 UpdateDiagStatus(DiagState.TX_OK)
@@ -401,7 +401,6 @@ Partial Public Class FormMain
         Dim ALMConfig As String
         Dim GPSRateConfig As String
         Dim VersionParts() As String
-        Dim AppendedVendor As String
         Dim TXStatusConfig As Integer
         Dim SAR As Integer
         Dim SRMTextEnableConfig As Integer
@@ -635,8 +634,7 @@ Partial Public Class FormMain
             Case "VEN" 'This is a response to the PSRT,VEN,?
                 ' The vendor ID joins fields 2 and 3 with the first six characters of field 4,
                 ' e.g. "AB", "12", "345678*1C" give "AB-12-345678".
-                AppendedVendor = PSRTString(2) & "-" & PSRTString(3) & "-" & PSRTString(4).Substring(0, 6)
-                CurrentStaticData.VendorID = AppendedVendor
+                CurrentStaticData.VendorID = PSRTString(2) & "-" & PSRTString(3) & "-" & PSRTString(4).Substring(0, 6)
                 MaskedTextBoxVendor.Enabled = False
 
             Case "TXS" 'This is a response to the PSRT,TXS,?

@@ -296,9 +296,7 @@ Partial Public Class FormMain
             ' Change status bar 
             ToolStripStatusLabelBaud.Text = CStr(SerialPort1.BaudRate) + " Baud"
             ConnectionStatusLabel.Text = My.Resources.proAISFormStrings.strConnecting
-            Dim combinedString As String
-            combinedString = "proAIS - " + SelectedComPort
-            Me.Text = combinedString
+            Me.Text = "proAIS - " + SelectedComPort
 
             ToolStripProgressBarConnection.Visible = True
             ToolStripProgressBarConnection.Style = ProgressBarStyle.Marquee
@@ -529,8 +527,6 @@ Partial Public Class FormMain
 
     Public Function SendCommand(ByVal command As String) As Boolean
 
-        Dim TimeoutString As String = Nothing
-
         ' Send command to serial port appending the NMEA 0183 <CR><LF> endings
 
         If SerialPort1.IsOpen Then
@@ -614,12 +610,10 @@ Partial Public Class FormMain
             ButtonPause.Image = My.Resources.Pause
             SerialPauseState = PauseState.Play
 
-            Dim o As Object
             Dim s As String
 
             ' Replays lines held while paused, in the order they arrived.
-            For Each o In SerialTextBuffer
-                s = o
+            For Each s In SerialTextBuffer
                 SerialTextUpdate(s)
             Next
         End If

@@ -673,9 +673,6 @@ Partial Public Class FormMain
             Exit Sub
         End If
 
-        Dim VesselListCopy As New VesselCollection
-        VesselListCopy = VesselList
-
         Dim selItem As New ListViewItem
         ' The top visible row is remembered before the list is rebuilt, so the scroll position can
         ' be restored afterwards.
@@ -689,7 +686,7 @@ Partial Public Class FormMain
         ' timer cannot change entries while rows are being built.
         ListMutex.WaitOne()
 
-        For Each thisVessel As Vessel In VesselListCopy
+        For Each thisVessel As Vessel In VesselList
             If thisVessel.Display = True Then
                 Dim item As ListViewItem
                 Dim subItems() As ListViewItem.ListViewSubItem

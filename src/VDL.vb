@@ -480,7 +480,7 @@ Public Class VDL
             ParseMessage8.Spare = CStr(Bin.Conversion.BinToUInt(BinString.Substring(38, 2)))
             ' Trailing fill bits are cut off before decoding so they do not form a partial
             ' character.
-            ParseMessage8.Data = (BinString.Substring(40, (BinString.Length - 40 - numFillBits)))
+            ParseMessage8.Data = (BinString.Substring(MSG8LENGTH, (BinString.Length - MSG8LENGTH - numFillBits)))
             ParseMessage8.Data = VDLBinToString(ParseMessage8.Data)
 
         End If
@@ -606,8 +606,7 @@ Public Class VDL
                     ParseMessage24.PartB.MMSI = CStr(Bin.Conversion.BinToUInt(BinString.Substring(8, 30)))
                     ParseMessage24.PartB.PartNumber = CInt(Bin.Conversion.BinToUInt(BinString.Substring(38, 2)))
                     ParseMessage24.PartB.Type = CInt(Bin.Conversion.BinToUInt(BinString.Substring(40, 8)))
-                    Dim tmp As String = (BinString.Substring(48, 42))
-                    ParseMessage24.PartB.VendorID = VDLBinToString(tmp)
+                    ParseMessage24.PartB.VendorID = VDLBinToString(BinString.Substring(48, 42))
                     ParseMessage24.PartB.CallSign = (BinString.Substring(90, 42))
                     ParseMessage24.PartB.CallSign = VDLBinToString(ParseMessage24.PartB.CallSign)
                     ParseMessage24.PartB.Dimension = CStr(Bin.Conversion.BinToUInt(BinString.Substring(132, 30)))
@@ -642,7 +641,7 @@ Public Class VDL
             ParseMessage14.RepeatIndicator = CInt(Bin.Conversion.BinToUInt(BinString.Substring(6, 2)))
             ParseMessage14.MMSI = CStr(Bin.Conversion.BinToUInt(BinString.Substring(8, 30)))
             ParseMessage14.spare = CInt(Bin.Conversion.BinToUInt(BinString.Substring(38, 2)))
-            ParseMessage14.SRMText = (BinString.Substring(40, (BinString.Length - 40 - numFillBits)))
+            ParseMessage14.SRMText = (BinString.Substring(MSG14LENGTH, (BinString.Length - MSG14LENGTH - numFillBits)))
             ParseMessage14.SRMText = VDLBinToString(ParseMessage14.SRMText)
 
         End If
