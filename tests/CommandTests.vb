@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 11: the commands tab. Each Update button is enabled by an unsent change, sends its
+''' The commands tab. Each Update button is enabled by an unsent change, sends its
 ''' setting after the unlock, and the unit's settings are read back on entering the tab.
 ''' </summary>
 Public Class CommandTests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 2 and 3: connecting to the unit and disconnecting from it.
+''' Connecting to the unit and disconnecting from it.
 ''' </summary>
 Public Class ConnectionTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 8: the diagnostics tab, polled every second while it is shown.
+''' The diagnostics tab, polled every second while it is shown.
 ''' </summary>
 Public Class DiagnosticsTests
 

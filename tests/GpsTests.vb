@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 7: the GPS tab, its chart for GPS or GLONASS, and the loss of the fix.
+''' The GPS tab, its chart for GPS or GLONASS, and the loss of the fix.
 ''' </summary>
 Public Class GpsTests
 

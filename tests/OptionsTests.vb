@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 14 and 15: the beep option kept in the user settings, Help > About, File > Exit.
+''' The beep option kept in the user settings, Help > About, File > Exit.
 ''' </summary>
 Public Class OptionsTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 13: a saved log played through the same parsers, one line per tick.
+''' A saved log played through the same parsers, one line per tick.
 ''' </summary>
 Public Class PlaybackTests
 

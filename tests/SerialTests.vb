@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 6: the serial tab. Received lines shown, pause and resume, typed lines sent, logging.
+''' The serial tab. Received lines shown, pause and resume, typed lines sent, logging.
 ''' </summary>
 Public Class SerialTests
 

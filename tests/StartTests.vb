@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 1: the start. The splash, then the main form with the serial ports listed.
+''' The start. The splash, then the main form with the serial ports listed.
 ''' </summary>
 Public Class StartTests
 

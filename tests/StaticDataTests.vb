@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 
 ''' <summary>
-''' Jobs 4 and 5: the static data tab, read from the unit and written to it.
+''' The static data tab, read from the unit and written to it.
 ''' </summary>
 Public Class StaticDataTests
 

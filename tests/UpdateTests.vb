@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 12: the firmware update, from the chosen .hex file to "update completed".
+''' The firmware update, from the chosen .hex file to "update completed".
 ''' </summary>
 Public Class UpdateTests
 
